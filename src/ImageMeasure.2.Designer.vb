@@ -1,0 +1,4 @@
+Partial Class ImageMeasure
+    Inherits System.Windows.Forms.Form
+
+End Class
