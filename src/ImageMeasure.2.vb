@@ -1,6 +1,23 @@
 Partial Public Class ImageMeasure
     Inherits System.Windows.Forms.Form
 
+    Friend PI As Double
+    Friend KeyName As String = "HKEY_CURRENT_USER\Software\Drabetia\ImgMeasure"
+    Friend ProductID1, ProductID2, KeyNumber As Long
+    Friend LastDay As Object
+    Friend Scale1, Scale2, Scale3, ScaleY1, ScaleY2, ScaleY3, ScaleX, ScaleY As Single
+    Friend ScaleN As Integer
+    Friend m_scale As Double = 1
+    Friend m_image, Undo_image As Image
+    Friend m_recent As New List(Of String)
+    Friend FileName As String
+    Friend UN, PointSet As Integer
+    Friend W As String
+    Friend LinePen As System.Drawing.Pen
+    Friend LineColor, LineColor2, CharacterColor, ImgBackColor As Color
+    Friend AngleAdustFlag, PenFlag, ScaleAdustFlag, MeasureXFlag, MeasureYFlag, MeasureSFlag, MeasureAFlag, MeasureRFlag As Boolean
+    Friend X1, X2, X3, X4, X5, Y1, Y2, Y3, Y4, Y5, XB, YB, XB2, YB2, A, B, C, L, R, I, K, I2, K2 As Single
+
     '++++++++++++Menu_Click++++++++++++++++++++++++++++++++++++++
 
 
@@ -59,6 +76,9 @@ Partial Public Class ImageMeasure
         ' written after this point would reach disk.
         My.Settings.Save()
 
+        ' Under Mono, End finalizes the still open window, which can crash before the registry
+        ' values above are written; disposing it first avoids that.
+        Me.Dispose()
         End
 
     End Sub
@@ -79,6 +99,143 @@ Partial Public Class ImageMeasure
         FileOpen()
 
 
+    End Sub
+
+    Private Sub FileOpen()
+        If FileName = "" Then Exit Sub
+        ' The copy is made inside Using, so the file is not left locked.
+        Try
+            Using img As Image = Image.FromFile(FileName)
+                m_image = New Bitmap(img)
+            End Using
+        Catch ex As Exception
+            MsgBox("画像ファイルを開けません。" & vbCrLf & FileName, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
+
+        LabelFileName.Text = System.IO.Path.GetFileName(FileName)
+        UpdateRecentFiles(FileName)
+        For Each item As ToolStripItem In New ToolStripItem() {ZoomN, ZoomP, mnuZoom, TurnLeft, TurnRight, AngleAdust, 表示VToolStripMenuItem, Measure, MeasureA, MeasureR, MeasureS, MeasureX, MeasureY, MeasureClear, LineColorSet, CharacterColorSet, BackColorChange, ClipCopy}
+            item.Enabled = True
+        Next
+        Label1.Visible = False
+        PictureBox1.Visible = True
+        DrawImage()
+    End Sub
+
+    ''' <summary>
+    ''' Shows m_image at m_scale. Magnify returns a new 32-bit bitmap, so measurements can be
+    ''' drawn into it and a redraw clears them.
+    ''' </summary>
+    Private Sub DrawImage()
+        PictureBox1.Image = Magnify(m_image, m_scale)
+        PictureBox1.ClientSize = PictureBox1.Image.Size
+    End Sub
+
+    Private Sub UpdateRecentFiles(ByVal path As String)
+        m_recent.Remove(path)
+        m_recent.Insert(0, path)
+        If m_recent.Count > 5 Then m_recent.RemoveAt(5)
+
+        mnRecent.DropDownItems.Clear()
+        For Each recent As String In m_recent
+            mnRecent.DropDownItems.Add(recent, Nothing, AddressOf RecentFile_Click)
+        Next
+    End Sub
+
+    Private Sub SaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAs.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
+
+        With SaveFileDialog1
+            .Filter = "BMP ファイル (*.bmp)|*.bmp|JPEG ファイル (*.jpg)|*.jpg"
+            .FileName = ""
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
+
+            ' The shown image, with what was drawn on it, is saved in the format of the extension.
+            Select Case LCase(System.IO.Path.GetExtension(.FileName))
+                Case ".jpg", ".jpeg"
+                    PictureBox1.Image.Save(.FileName, Imaging.ImageFormat.Jpeg)
+                Case Else
+                    PictureBox1.Image.Save(.FileName, Imaging.ImageFormat.Bmp)
+            End Select
+        End With
+    End Sub
+
+    Private Sub SaveAsTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsTool.Click
+        SaveAs_Click(sender, e)
+    End Sub
+
+    Private Sub ToolStripMenuItemPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemPrint.Click
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.Print()
+    End Sub
+
+    Private Sub ToolStripPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripPrint.Click
+        ToolStripMenuItemPrint_Click(sender, e)
+    End Sub
+
+    Private Sub ToolStripMenuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuPrintPreview.Click
+        PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripPrintPreview.Click
+        ToolStripMenuPrintPreview_Click(sender, e)
+    End Sub
+
+    Private Sub ToolStripMenuPrintSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuPrintSetup.Click
+        PageSetupDialog1.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the shown image, with its measurements, as large as the margins allow without
+    ''' changing its proportions. With no image open the page stays blank.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim img As Image = PictureBox1.Image
+        Dim rate As Double
+
+        If img Is Nothing Then Exit Sub
+        rate = Math.Min(e.MarginBounds.Width / img.Width, e.MarginBounds.Height / img.Height)
+        e.Graphics.DrawImage(img, e.MarginBounds.X, e.MarginBounds.Y, CInt(img.Width * rate), CInt(img.Height * rate))
+    End Sub
+
+    Private Sub UNDO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UNDO.Click
+        PictureBox1.Image = Undo_image
+        UNDO.Enabled = False
+    End Sub
+
+    Private Sub Pen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pen.Click
+        PenFlag = True
+        PointSet = 0
+        Pen.Checked = True
+        MsgText.Text = "ペン:  始点を指定してください。"
+    End Sub
+
+    Private Sub BackColorWhite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackColorWhite.Click
+        ImgBackColor = Color.White
+        BackColorWhite.Checked = True
+        BackColorBlack.Checked = False
+    End Sub
+
+    Private Sub BackColorBlack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackColorBlack.Click
+        ImgBackColor = Color.Black
+        BackColorWhite.Checked = False
+        BackColorBlack.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' The items 1.000, 1.00, 1.0 and 1 leave 3 - UN decimals in the measured values.
+    ''' </summary>
+    Private Sub Unit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Unit.SelectedIndexChanged, Unit.Click
+        UN = Unit.SelectedIndex
+    End Sub
+
+    Private Sub 画像を水平に回転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 画像を水平に回転ToolStripMenuItem.Click
+        AngleAdust_Click(sender, e)
+    End Sub
+
+    Private Sub RecentFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        FileName = CType(sender, ToolStripItem).Text
+        FileOpen()
     End Sub
 
 End Class

@@ -50,7 +50,7 @@ Partial Public Class ImageMeasure
             ' character 2, the month at 6 and the day at 8. DateSerial carries day + 30 into later
             ' months, so 20240120 gives 2024-02-19.
             TodayDate = DateSerial(Mid$(CStr(StartDay), 2, 4), Mid$(CStr(StartDay), 6, 2), Mid$(CStr(StartDay), 8) + 30)
-            LastDay = DateSerial(Mid(DateString, 1, 4), Mid(DateString, 6, 2), Mid(DateString, 9))
+            LastDay = DateSerial(Mid(DateString, 7, 4), Mid(DateString, 1, 2), Mid(DateString, 4, 2))
             ' LastDay is the number of days from today to the end date. Zero or less means the
             ' trial has expired.
             LastDay = DateDiff(DateInterval.Day, CDate(LastDay), CDate(TodayDate))
