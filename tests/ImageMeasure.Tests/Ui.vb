@@ -37,6 +37,8 @@ Friend Class Ui
     Friend Sub Start(ByVal ParamArray trial() As Action(Of Form))
         Expect(If(trial.Length = 0, {CType(AddressOf Close, Action(Of Form))}, trial))
         Clock.Start()
+        ' The real pointer stays off the window, so that only the tests move over the picture.
+        Cursor.Position = Point.Empty
         Form = ImageMeasure.My.MyProject.Forms.ImageMeasure
         Form.Show()
         Application.DoEvents()
@@ -86,9 +88,9 @@ Friend Class Ui
                End Sub
     End Function
 
-    ''' <summary>Presses the button of a dialog that answers OK.</summary>
+    ''' <summary>Presses the dialog's accept button, as the Enter key does.</summary>
     Friend Shared Sub Accept(ByVal dialog As Form)
-        Buttons(dialog).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+        dialog.AcceptButton.PerformClick()
     End Sub
 
     Friend Shared Function Buttons(ByVal parent As Control) As IEnumerable(Of ButtonBase)
