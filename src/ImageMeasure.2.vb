@@ -166,6 +166,9 @@ Partial Public Class ImageMeasure
     End Sub
 
     Private Sub ToolStripMenuItemPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemPrint.Click
+        ' Under Mono the print dialog wraps the document's print controller, and the preview leaves
+        ' its own there, so each print starts from a plain one that goes to the printer.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         If PrintDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.Print()
     End Sub
 
@@ -174,6 +177,9 @@ Partial Public Class ImageMeasure
     End Sub
 
     Private Sub ToolStripMenuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuPrintPreview.Click
+        ' Mono's preview draws the pages into itself only when the document has no controller that a
+        ' print left; with one, it sends them to the printer.
+        PrintDocument1.PrintController = Nothing
         PrintPreviewDialog1.ShowDialog()
     End Sub
 

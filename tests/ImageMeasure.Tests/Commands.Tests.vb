@@ -46,13 +46,25 @@ Public Class CommandsTests
         Assert.False(IO.File.Exists(cancelled))
     End Sub
 
-    ''' <summary>Prints through the print dialog to a preview controller and returns the page.</summary>
+    ''' <summary>
+    ''' Prints through the print dialog, with a preview controller put in while the dialog is open,
+    ''' and returns the page.
+    ''' </summary>
     Private Shared Function PrintedPage(ByVal ui As Ui, ByVal command As ToolStripItem) As Bitmap
         Dim preview As New PreviewPrintController()
-        ui.Form.PrintDocument1.PrintController = preview
-        ui.Expect(AddressOf Ui.Accept)
+        ui.Expect(Sub(dialog)
+                      ui.Form.PrintDocument1.PrintController = preview
+                      Ui.Accept(dialog)
+                  End Sub)
         command.PerformClick()
         Return CType(preview.GetPreviewPageInfo().Single().Image, Bitmap)
+    End Function
+
+    ''' <summary>The jobs the print queue has done.</summary>
+    Private Shared Function PrintedJobs() As Integer
+        Using lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return lpstat.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
     End Function
 
     Private Shared Function Blue(ByVal page As Bitmap) As Rectangle
@@ -90,8 +102,9 @@ Public Class CommandsTests
     End Sub
 
     <Fact>
-    Public Sub PreviewAndPageSetupOpenTheirDialogsAndThePageSetIsPrinted()
+    Public Sub PreviewShowsThePagePrintsReachTheQueueAndThePageSetIsUsed()
         Dim preview As Form = Nothing
+        Dim shown As New Bitmap(400, 300)
 
         Using ui As New Ui()
             ui.Start()
@@ -103,15 +116,30 @@ Public Class CommandsTests
             Assert.Same(ui.Form.PrintPreviewDialog1, preview)
 
             ui.Open(Ui.Picture())
-            ui.Expect(AddressOf Ui.Close)
+            Dim jobs As Integer = PrintedJobs()
+            ui.Expect(AddressOf Ui.Accept)
+            ui.Form.ToolStripMenuItemPrint.PerformClick()
+            ui.Expect(Sub(dialog)
+                          Application.DoEvents()
+                          ui.Form.PrintPreviewDialog1.PrintPreviewControl.DrawToBitmap(shown, New Rectangle(0, 0, 400, 300))
+                          dialog.Close()
+                      End Sub)
             ui.Form.ToolStripMenuPrintPreview.PerformClick()
+            Assert.NotEqual(Rectangle.Empty, Blue(shown))
+            ui.Expect(AddressOf Ui.Accept)
+            ui.Form.ToolStripPrint.PerformClick()
+            For wait As Integer = 1 To 100
+                If PrintedJobs() = jobs + 2 Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Assert.Equal(jobs + 2, PrintedJobs())
+
             Dim portrait As Integer = Blue(PrintedPage(ui, ui.Form.ToolStripPrint)).Width
             ui.Expect(Sub(dialog)
                           Ui.Buttons(dialog).OfType(Of RadioButton).Single(Function(b) b.Text.Replace("&", "") = "Landscape").Checked = True
                           Ui.Accept(dialog)
                       End Sub)
             ui.Form.ToolStripMenuPrintSetup.PerformClick()
-
             ' Landscape margins are wider, so the picture is printed larger.
             Assert.True(ui.Form.PrintDocument1.DefaultPageSettings.Landscape)
             Assert.InRange(Blue(PrintedPage(ui, ui.Form.ToolStripPrint)).Width / portrait, 1.3, 1.4)
