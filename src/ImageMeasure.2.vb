@@ -143,6 +143,11 @@ Partial Public Class ImageMeasure
         Next
     End Sub
 
+    Private Sub RecentFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        FileName = CType(sender, ToolStripItem).Text
+        FileOpen()
+    End Sub
+
     Private Sub SaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAs.Click
         If PictureBox1.Image Is Nothing Then Exit Sub
 
@@ -237,11 +242,6 @@ Partial Public Class ImageMeasure
 
     Private Sub 画像を水平に回転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 画像を水平に回転ToolStripMenuItem.Click
         AngleAdust_Click(sender, e)
-    End Sub
-
-    Private Sub RecentFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        FileName = CType(sender, ToolStripItem).Text
-        FileOpen()
     End Sub
 
 End Class
