@@ -889,7 +889,7 @@ Partial Public Class ImageMeasure
         Me.Location = New System.Drawing.Point(100, 100)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "ImageMeasure"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "ImgMeasure Ver.1.14"
         Me.StatusStrip1.ResumeLayout(False)
         Me.StatusStrip1.PerformLayout()

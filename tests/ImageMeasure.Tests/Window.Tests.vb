@@ -7,7 +7,7 @@ Public Class WindowTests
     Public Sub StartShowsTheTrialThenRestoresWhatExitSaved()
         Dim trial As String = Nothing
         Dim registerEnabled As Boolean = True
-        Dim saved As New Dictionary(Of String, Object) From {{"Width", 700}, {"Height", 500}, {"Scale3", "0.25"}, {"ScaleY3", "0.5"}, {"ScaleN", 3}}
+        Dim saved As New Dictionary(Of String, Object) From {{"Left", 120}, {"Top", 80}, {"Width", 700}, {"Height", 500}, {"Scale3", "0.25"}, {"ScaleY3", "0.5"}, {"ScaleN", 3}}
 
         Using ui As New Ui(saved)
             ImageMeasure.My.MySettings.Default.RecentFile1 = "/pictures/new.bmp"
@@ -23,7 +23,7 @@ Public Class WindowTests
             Assert.Equal(Str(Registry.GetValue(Ui.KeyName, "ProductID1", Nothing)) & " -" & Str(Registry.GetValue(Ui.KeyName, "ProductID2", Nothing)) & "|試用期間はあと 30日です。", trial)
             Assert.False(registerEnabled)
             With ui.Form
-                Assert.Equal(New Size(700, 500), .Size)
+                Assert.Equal(New Rectangle(120, 80, 700, 500), .Bounds)
                 Assert.Equal(0.25F, .ScaleX)
                 Assert.Equal(0.5F, .ScaleY)
                 Assert.True(.写真ToolStripMenuItem.Checked)
