@@ -3,8 +3,6 @@ Imports System.Drawing.Printing
 ''' <summary>Save as, printing, undo, pen, background colour, decimal places and the level menu.</summary>
 Public Class CommandsTests
 
-    Private Shared ReadOnly UnitScale As New Dictionary(Of String, Object) From {{"Scale1", "1"}, {"ScaleY1", "1"}}
-
     Private Shared Function Output(ByVal name As String) As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "imagemeasure-tests", name)
         IO.File.Delete(path)
@@ -149,9 +147,7 @@ Public Class CommandsTests
 
     <Fact>
     Public Sub UndoPutsBackTheImageBeforeTheLastMeasurement()
-        Using ui As New Ui()
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture()
             Assert.False(ui.Form.UNDO.Enabled)
             MeasureX(ui)
             Assert.Equal(Color.Red.ToArgb(), ui.Shown().GetPixel(120, 200).ToArgb())
@@ -165,9 +161,7 @@ Public Class CommandsTests
 
     <Fact>
     Public Sub PenDrawsOneSegmentBetweenTwoClicks()
-        Using ui As New Ui()
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture()
             ui.Form.Pen.PerformClick()
             Assert.True(ui.Form.Pen.Checked)
             Assert.Equal("ペン:  始点を指定してください。", ui.Form.MsgText.Text)
@@ -183,9 +177,7 @@ Public Class CommandsTests
 
     <Fact>
     Public Sub LevellingFromTheMenuFillsTheCornersWithTheChosenBackColour()
-        Using ui As New Ui()
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture()
             ui.Form.BackColorWhite.PerformClick()
             ui.Form.BackColorBlack.PerformClick()
             Assert.True(ui.Form.BackColorBlack.Checked)
@@ -213,9 +205,7 @@ Public Class CommandsTests
 
     <Fact>
     Public Sub DecimalPlacesFollowTheUnitItem()
-        Using ui As New Ui(UnitScale)
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.Unit.SelectedIndex = 2
             MeasureX(ui)
             Assert.Equal("200.0", ui.Form.W)

@@ -4,13 +4,6 @@
 ''' </summary>
 Public Class MeasureTests
 
-    Private Shared Function Started() As Ui
-        Dim ui As New Ui(New Dictionary(Of String, Object) From {{"Scale1", "1"}, {"ScaleY1", "1"}})
-        ui.Start()
-        ui.Open(Ui.Picture())
-        Return ui
-    End Function
-
     Private Shared Sub Clicks(ByVal ui As Ui, ByVal tool As ToolStripItem, ByVal ParamArray points() As Point)
         tool.PerformClick()
         For Each p In points
@@ -26,7 +19,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub HorizontalLengthDrawsTheDimensionWithItsValue()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.Unit.SelectedIndex = 1
             Clicks(ui, ui.Form.水平方向の計測ToolStripMenuItem, New Point(220, 100), New Point(20, 100), New Point(120, 200))
             Assert.Equal("200.00", ui.Form.W)
@@ -44,7 +37,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub VerticalLengthDrawsTheDimensionWithItsValue()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             Clicks(ui, ui.Form.MeasureY, New Point(30, 220), New Point(30, 20), New Point(300, 120))
             Assert.Equal("200.000", ui.Form.W)
             Assert.Equal(Red, Drawn(ui, 300, 60))
@@ -58,7 +51,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub SlantedLengthScalesEachAxisAndTakesTheTextClickOnTheEndPoint()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ' The dimension line runs parallel to the measured one, through the text click.
             Clicks(ui, ui.Form.MeasureS, New Point(0, 100), New Point(100, 100), New Point(110, 60))
             Assert.Equal("100.000", ui.Form.W)
@@ -73,7 +66,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub AngleDrawsTheArcBetweenTwoLinesWithItsDegrees()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             Clicks(ui, ui.Form.MeasureA, New Point(10, 100), New Point(90, 100), New Point(10, 10), New Point(90, 90), New Point(60, 80))
             Assert.Equal("45°", ui.Form.W)
             Assert.Equal(Red, Drawn(ui, 95, 100))
@@ -86,7 +79,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub ArcRadiusFromThreePointsDrawsTheCircleAndItsCentre()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             Clicks(ui, ui.Form.MeasureR, New Point(0, 10), New Point(10, 0), New Point(20, 10))
             Assert.Equal("10", ui.Form.W)
 
@@ -100,7 +93,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub ScaleModesSetTheScaleAndKeepMenuAndComboInStep()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             With ui.Form
                 .スキャナーToolStripMenuItem.PerformClick()
                 Assert.Equal({False, True, False}, { .マイクロスコープToolStripMenuItem.Checked, .スキャナーToolStripMenuItem.Checked, .写真ToolStripMenuItem.Checked})
@@ -121,7 +114,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub RotatingTurnsTheImageAQuarterEachWay()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.TurnLeft.PerformClick()
             Assert.Equal(New Size(300, 400), ui.Shown().Size)
             ' The blue rectangle's corner at (50,50) turns to the lower left.
@@ -139,7 +132,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub LevellingTurnsTheImageByTheReferenceLine()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.BackColorBlack.PerformClick()
             Clicks(ui, ui.Form.AngleAdust, New Point(50, 50), New Point(250, 150))
             ' The top edge of the blue rectangle now runs along its diagonal, about 26.6 degrees.
@@ -150,7 +143,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub ZoomKeepsMeasuredValuesInRealUnits()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.ZoomP.PerformClick()
             ui.Form.画像の拡大ToolStripMenuItem.PerformClick()
             Assert.Equal(New Size(576, 432), ui.Shown().Size)
@@ -166,7 +159,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub LineAndTextColoursAreTheChosenOnes()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.LineBlue.PerformClick()
             ui.Form.CharacterYello.PerformClick()
             Assert.Equal({False, False, False, False, True}, {ui.Form.LineWhite.Checked, ui.Form.LineYello.Checked, ui.Form.LineRed.Checked, ui.Form.LineBlack.Checked, ui.Form.LineBlue.Checked})
@@ -181,7 +174,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub ClearShowsTheImageWithoutWhatWasDrawn()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             Clicks(ui, ui.Form.MeasureX, New Point(20, 200), New Point(220, 200), New Point(120, 250))
             Assert.Equal(Red, Drawn(ui, 60, 250))
             ui.Form.計測の消去ToolStripMenuItem.PerformClick()
@@ -191,7 +184,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub CopyPutsTheShownImageOnTheClipboard()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             Clicks(ui, ui.Form.MeasureX, New Point(20, 200), New Point(220, 200), New Point(120, 250))
             Clipboard.SetText("text")
             ui.Form.ClipCopy.PerformClick()
@@ -203,7 +196,7 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub PointerShowsItsPositionAndARightClickCancelsTheTool()
-        Using ui As Ui = Started()
+        Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             ui.Form.ZoomP.PerformClick()
             ui.Move(240, 120)
             Assert.Equal("X200", ui.Form.ToolStripStatusLabelX.Text)

@@ -33,6 +33,17 @@ Friend Class Ui
         End With
     End Sub
 
+    ''' <summary>Scale 1 in the first scale mode: one unit a pixel.</summary>
+    Friend Shared ReadOnly UnitScale As New Dictionary(Of String, Object) From {{"Scale1", "1"}, {"ScaleY1", "1"}}
+
+    ''' <summary>Shows the window, closing the trial dialog, and opens the test picture.</summary>
+    Friend Shared Function WithPicture(Optional ByVal saved As Dictionary(Of String, Object) = Nothing) As Ui
+        Dim ui As New Ui(saved)
+        ui.Start()
+        ui.Open(Picture())
+        Return ui
+    End Function
+
     ''' <summary>Shows the window. Without answers, the trial dialog is closed.</summary>
     Friend Sub Start(ByVal ParamArray trial() As Action(Of Form))
         Expect(If(trial.Length = 0, {CType(AddressOf Close, Action(Of Form))}, trial))

@@ -135,9 +135,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub CalibrationSetsTheScaleOfTheCurrentModeFromTheReferenceLine()
-        Using ui As New Ui()
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture()
             ui.Form.ZoomP.PerformClick()
             ui.Form.スキャナーToolStripMenuItem.PerformClick()
 
@@ -162,9 +160,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub CalibrationRefusesANonNumericLengthAndCancelChangesNothing()
-        Using ui As New Ui()
-            ui.Start()
-            ui.Open(Ui.Picture())
+        Using ui As Ui = Ui.WithPicture()
             ui.Form.スケールの調整ToolStripButton.PerformClick()
             ui.Click(10, 20)
             ui.Expect(Sub(dialog)
