@@ -76,9 +76,12 @@ Partial Public Class ImageMeasure
         ' written after this point would reach disk.
         My.Settings.Save()
 
-        ' Under Mono, End finalizes the still open window, which can crash before the registry
-        ' values above are written; disposing it first avoids that.
+        ' Under Mono, End finalizes the window and the dialogs that were closed but not disposed,
+        ' and a message box that a dialog owned can then crash before the registry values above
+        ' are written; disposing them first avoids that.
         Me.Dispose()
+        My.Forms.KeyNo = Nothing
+        My.Forms.ScaleAdust = Nothing
         End
 
     End Sub

@@ -19,10 +19,11 @@ Public Class KeyNo
     End Sub
 
     Private Sub KeyNo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Without a valid key, an expired trial ends the program here. The window is disposed
-        ' first for the same reason as in ExitXToolStripMenuItem_Click.
+        ' Without a valid key, an expired trial ends the program here. The window and this dialog
+        ' are disposed first for the same reason as in ExitXToolStripMenuItem_Click.
         If Not Registered And ImageMeasure.LastDay <= 0 Then
             ImageMeasure.Dispose()
+            Me.Dispose()
             End
         End If
     End Sub

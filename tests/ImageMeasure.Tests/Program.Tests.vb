@@ -36,10 +36,28 @@ Friend Class Started
         Return Shell("wmctrl", "-l").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Split({" "c}, 4, StringSplitOptions.RemoveEmptyEntries))
     End Function
 
-    ''' <summary>Closes the window as its close button does.</summary>
+    ''' <summary>Closes the window as its close button does, and waits until it is gone.</summary>
     Friend Sub Close(ByVal title As String)
         Shell("wmctrl", "-i -c " & Titles(title))
+        For i As Integer = 1 To 100
+            If Not Windows().Any(Function(w) w(0) = Titles(title)) Then Exit Sub
+            Threading.Thread.Sleep(100)
+        Next
     End Sub
+
+    ''' <summary>Types a wrong key into the trial dialog, presses Enter and closes the message.</summary>
+    Friend Sub EnterAWrongKey()
+        Shell("xdotool", "windowactivate --sync " & Titles("ユーザー登録") & " type 99999")
+        Shell("xdotool", "key Return")
+        Assert.True(WaitFor("ImageMeasure"))
+        Close("ImageMeasure")
+    End Sub
+
+    ''' <summary>A value as the program saved it: this process keeps the registry values it read before.</summary>
+    Friend Shared Function Saved(ByVal name As String) As String
+        Dim file As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono/registry/CurrentUser/software/drabetia/imgmeasure/values.xml")
+        Return Xml.Linq.XDocument.Load(file).Root.Elements("value").Where(Function(v) v.Attribute("name").Value = name).Select(Function(v) v.Value).SingleOrDefault()
+    End Function
 
     ''' <summary>Every text the program's windows show: Mono names each control's window by it.</summary>
     Friend Function Texts() As String
@@ -69,39 +87,44 @@ End Class
 Public Class ProgramTests
 
     <Fact>
-    Public Sub ExitSavesBoundsScalesAndRecentFilesAfterOpeningTheArgument()
+    Public Sub ExitSavesBoundsScalesAndRecentFilesAfterOpeningTheArgumentAndAWrongKey()
         Dim picture As String = Ui.Picture("argument.bmp")
         Dim saved As New Dictionary(Of String, Object) From {{"Width", 700}, {"Height", 500}, {"Scale2", "0.5"}, {"ScaleY2", "0.25"}, {"ScaleN", 2}}
 
-        Using program As New Started(saved, """" & picture & """")
-            Assert.True(program.WaitFor("ユーザー登録"))
-            program.Close("ユーザー登録")
-            Assert.True(program.WaitFor("ImgMeasure Ver.1.14"))
-            program.Close("ImgMeasure Ver.1.14")
-            Assert.True(program.Ended())
-            Assert.Equal(0, program.Process.ExitCode)
-        End Using
+        ' End crashed in some runs only after the trial dialog had shown a message.
+        For attempt As Integer = 1 To 3
+            Using program As New Started(saved, """" & picture & """")
+                Assert.True(program.WaitFor("ユーザー登録"))
+                program.EnterAWrongKey()
+                program.Close("ユーザー登録")
+                Assert.True(program.WaitFor("ImgMeasure Ver.1.14"))
+                program.Close("ImgMeasure Ver.1.14")
+                Assert.True(program.Ended())
+                Assert.Equal(0, program.Process.ExitCode)
+            End Using
 
-        Assert.Equal(700, Registry.GetValue(Ui.KeyName, "Width", Nothing))
-        Assert.Equal(500, Registry.GetValue(Ui.KeyName, "Height", Nothing))
-        Assert.Equal(2, Registry.GetValue(Ui.KeyName, "ScaleN", Nothing))
-        Assert.Equal("0.5", Registry.GetValue(Ui.KeyName, "Scale2", Nothing))
-        Assert.Equal("0.25", Registry.GetValue(Ui.KeyName, "ScaleY2", Nothing))
-        Dim settings As String = IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories).Single(Function(f) f.Contains("ImageMeasure.exe"))
-        Assert.Contains("<value>" & picture & "</value>", IO.File.ReadAllText(settings))
+            Assert.Equal({"100", "100", "700", "500", "2", "0.5", "0.25", "0.05"}, {"Left", "Top", "Width", "Height", "ScaleN", "Scale2", "ScaleY2", "Scale3"}.Select(AddressOf Started.Saved))
+            Dim settings As String = IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories).Single(Function(f) f.Contains("ImageMeasure.exe"))
+            Assert.Contains("<value>" & picture & "</value>", IO.File.ReadAllText(settings))
+        Next
     End Sub
 
     <Fact>
-    Public Sub ExpiredTrialEndsTheProgramWhenItsDialogCloses()
+    Public Sub ExpiredTrialEndsTheProgramWhenItsDialogClosesAfterAWrongKey()
         Dim firstRun As Long = CLng(Format(Today.AddDays(-31), "yyyyMMdd")) - 19600805
 
-        Using program As New Started(New Dictionary(Of String, Object) From {{"ProductID1", firstRun}, {"ProductID2", 123401}})
-            Assert.True(program.WaitFor("ユーザー登録"))
-            Assert.Contains("試用期限が切れています。", program.Texts())
-            program.Close("ユーザー登録")
-            Assert.True(program.Ended())
-            Assert.DoesNotContain("ImgMeasure Ver.1.14", program.Titles.Keys)
-        End Using
+        ' As after Exit, End crashed in some runs only after the dialog had shown a message.
+        For attempt As Integer = 1 To 3
+            Using program As New Started(New Dictionary(Of String, Object) From {{"ProductID1", firstRun}, {"ProductID2", 123401}})
+                Assert.True(program.WaitFor("ユーザー登録"))
+                Assert.Contains("試用期限が切れています。", program.Texts())
+                program.EnterAWrongKey()
+                program.Close("ユーザー登録")
+                Assert.True(program.Ended())
+                Assert.Equal(0, program.Process.ExitCode)
+                Assert.DoesNotContain("ImgMeasure Ver.1.14", program.Titles.Keys)
+            End Using
+        Next
     End Sub
 
 End Class
