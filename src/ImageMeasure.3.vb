@@ -154,12 +154,16 @@ Partial Public Class ImageMeasure
                   L = 10
                End If
 
-               ' Orders the points so X1 <= X2; the layout test and arrow directions below rely on
-               ' X2 - X1 being non-negative. XB is only scratch here.
+               ' Orders the points so X1 <= X2, each Y staying with its X; the layout test and
+               ' arrow directions below rely on X2 - X1 being non-negative. XB and YB are only
+               ' scratch here.
                If X1 > X2 Then
                   XB = X2
                   X2 = X1
                   X1 = XB
+                  YB = Y2
+                  Y2 = Y1
+                  Y1 = YB
                End If
 
                ' Snapshot is taken before anything is drawn, so Undo brings back the image without
@@ -263,6 +267,9 @@ Partial Public Class ImageMeasure
                   YB = Y2
                   Y2 = Y1
                   Y1 = YB
+                  XB = X2
+                  X2 = X1
+                  X1 = XB
                End If
 
                Undo_image = New Bitmap(PictureBox1.Image)
@@ -762,5 +769,6 @@ Partial Public Class ImageMeasure
 
       f.Dispose()
       Brushes.Dispose()
+      g.Dispose()
    End Sub
 End Class

@@ -245,7 +245,7 @@ Partial Public Class ImageMeasure
                 Y4 = Y1 - K
             End If
 
-            If XB2 > 0 Then
+            If XB2 <> -1 Then
                 ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
                       PictureBox1.PointToScreen(New Point(XB2, YB2)), LineColor2)
 
@@ -306,6 +306,8 @@ Partial Public Class ImageMeasure
             XB = e.X
             YB = e.Y
         End If
+
+        myGraph.Dispose()
     End Sub
 #End Region
 

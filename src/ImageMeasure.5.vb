@@ -280,6 +280,9 @@ Partial Public Class ImageMeasure
         'いつものように描画
         g.DrawImage(tmpImage, New Point(0, 0))
 
+        g.Dispose()
+        mtrx.Dispose()
+        tmpImage.Dispose()
         Return bmp
     End Function
 
@@ -321,6 +324,7 @@ Partial Public Class ImageMeasure
         '縮小描画
         g.DrawImage(Source, area)
 
+        g.Dispose()
         Return dst
     End Function
 

@@ -32,6 +32,11 @@ Public Class MeasureTests
             Clicks(ui, ui.Form.MeasureX, New Point(300, 250), New Point(330, 250), New Point(310, 280))
             Assert.Equal("30.000", ui.Form.W)
             Assert.Equal(Red, Drawn(ui, 292, 280))
+
+            ' Each extension line starts at its own clicked point, whichever of the two is right.
+            Clicks(ui, ui.Form.MeasureX, New Point(380, 20), New Point(340, 60), New Point(360, 100))
+            Assert.Equal(Red, Drawn(ui, 380, 40))
+            Assert.Equal(White, Drawn(ui, 340, 40))
         End Using
     End Sub
 
@@ -46,6 +51,11 @@ Public Class MeasureTests
             Clicks(ui, ui.Form.垂直方向の計測ToolStripMenuItem, New Point(360, 100), New Point(360, 140), New Point(380, 120))
             Assert.Equal("40.000", ui.Form.W)
             Assert.Equal(Red, Drawn(ui, 380, 50))
+
+            ' Each extension line starts at its own clicked point, whichever of the two is lower.
+            Clicks(ui, ui.Form.MeasureY, New Point(100, 280), New Point(60, 240), New Point(150, 260))
+            Assert.Equal(Red, Drawn(ui, 80, 240))
+            Assert.Equal(White, Drawn(ui, 80, 280))
         End Using
     End Sub
 
