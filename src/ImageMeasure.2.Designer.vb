@@ -1,4 +1,0 @@
-Partial Class ImageMeasure
-    Inherits System.Windows.Forms.Form
-
-End Class
