@@ -27,7 +27,7 @@ Partial Public Class ImageMeasure
     Friend WithEvents ToolStripStatusLabelY As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabelX As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
-    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenTool As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ScaleSelect As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents スケールの調整ToolStripButton As System.Windows.Forms.ToolStripButton
@@ -60,16 +60,16 @@ Partial Public Class ImageMeasure
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ClipCopy As System.Windows.Forms.ToolStripButton
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents スケールToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents スケールの選択ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents マイクロスコープToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マイクロスコープ1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マイクロスコープ2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents スキャナーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 写真ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents スケールの調整ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 表示VToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 画像の回転RToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 画像の右回転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 画像の左回転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 画像を水平に回転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -34,8 +34,8 @@ Partial Public Class ImageMeasure
     ''' <summary>
     ''' The toolbar button shares the menu's open handler, so both behave the same.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        Call FileToolStripMenuItem_Click(sender, e)
+    Private Sub OpenTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenTool.Click
+        Call OpenToolStripMenuItem_Click(sender, e)
     End Sub
 
     Private Sub ExitXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitXToolStripMenuItem.Click
@@ -86,7 +86,7 @@ Partial Public Class ImageMeasure
 
     End Sub
 
-    Private Sub FileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileToolStripMenuItem.Click
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
 
         With OpenFileDialog1
             ' The first filter entry limits the list to BMP and JPEG files. The second lets any
@@ -118,7 +118,7 @@ Partial Public Class ImageMeasure
 
         LabelFileName.Text = System.IO.Path.GetFileName(FileName)
         UpdateRecentFiles(FileName)
-        For Each item As ToolStripItem In New ToolStripItem() {ZoomN, ZoomP, mnuZoom, TurnLeft, TurnRight, AngleAdust, 表示VToolStripMenuItem, Measure, MeasureA, MeasureR, MeasureS, MeasureX, MeasureY, MeasureClear, LineColorSet, CharacterColorSet, BackColorChange, ClipCopy}
+        For Each item As ToolStripItem In New ToolStripItem() {ZoomN, ZoomP, mnuZoom, TurnLeft, TurnRight, AngleAdust, 画像の回転RToolStripMenuItem, Measure, MeasureA, MeasureR, MeasureS, MeasureX, MeasureY, MeasureClear, LineColorSet, CharacterColorSet, BackColorChange, ClipCopy}
             item.Enabled = True
         Next
         Label1.Visible = False

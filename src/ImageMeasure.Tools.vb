@@ -140,7 +140,7 @@ Partial Public Class ImageMeasure
         TurnLeft.Enabled = False
         TurnRight.Enabled = False
         AngleAdust.Enabled = False
-        表示VToolStripMenuItem.Enabled = False
+        画像の回転RToolStripMenuItem.Enabled = False
         Measure.Enabled = False
         MeasureA.Enabled = False
         MeasureR.Enabled = False
@@ -328,41 +328,41 @@ Partial Public Class ImageMeasure
         Return dst
     End Function
 
-    Private Sub マイクロスコープToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles マイクロスコープToolStripMenuItem.Click
+    Private Sub マイクロスコープ1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles マイクロスコープ1ToolStripMenuItem.Click
         ScaleSet(1)
     End Sub
 
-    Private Sub スキャナーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles スキャナーToolStripMenuItem.Click
+    Private Sub マイクロスコープ2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles マイクロスコープ2ToolStripMenuItem.Click
         ScaleSet(2)
 
     End Sub
 
-    Private Sub 写真ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 写真ToolStripMenuItem.Click
+    Private Sub スキャナーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles スキャナーToolStripMenuItem.Click
         ScaleSet(3)
     End Sub
 
     Public Sub ScaleSet(ByVal N As Integer)
         Select Case N
             Case 1
-                マイクロスコープToolStripMenuItem.Checked = True
+                マイクロスコープ1ToolStripMenuItem.Checked = True
+                マイクロスコープ2ToolStripMenuItem.Checked = False
                 スキャナーToolStripMenuItem.Checked = False
-                写真ToolStripMenuItem.Checked = False
                 ScaleX = Scale1
                 ScaleY = ScaleY1
                 ' Setting SelectedIndex raises SelectedIndexChanged, which calls ScaleSet again
                 ' with the same N. The nested call sets the same index, so no further event fires.
                 ScaleSelect.SelectedIndex = 0
             Case 2
-                スキャナーToolStripMenuItem.Checked = True
-                マイクロスコープToolStripMenuItem.Checked = False
-                写真ToolStripMenuItem.Checked = False
+                マイクロスコープ2ToolStripMenuItem.Checked = True
+                マイクロスコープ1ToolStripMenuItem.Checked = False
+                スキャナーToolStripMenuItem.Checked = False
                 ScaleX = Scale2
                 ScaleY = ScaleY2
                 ScaleSelect.SelectedIndex = 1
             Case 3
-                写真ToolStripMenuItem.Checked = True
-                マイクロスコープToolStripMenuItem.Checked = False
-                スキャナーToolStripMenuItem.Checked = False
+                スキャナーToolStripMenuItem.Checked = True
+                マイクロスコープ1ToolStripMenuItem.Checked = False
+                マイクロスコープ2ToolStripMenuItem.Checked = False
                 ScaleX = Scale3
                 ScaleY = ScaleY3
                 ScaleSelect.SelectedIndex = 2
@@ -414,7 +414,7 @@ Partial Public Class ImageMeasure
         Y2 = 0
     End Sub
 
-    Private Sub 水平方向の計測ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 水平方向の計測ToolStripMenuItem.Click
+    Private Sub 水平方向の計測ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 水平方向の計測ToolStripMenuItem.Click
         MeasureX_Click(sender, e)
     End Sub
 

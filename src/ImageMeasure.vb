@@ -18,7 +18,7 @@ Partial Public Class ImageMeasure
         Me.ToolStripStatusLabelY = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStripStatusLabelX = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
-        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.OpenTool = New System.Windows.Forms.ToolStripButton()
         Me.SaveAsTool = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripPrintPreview = New System.Windows.Forms.ToolStripButton()
@@ -61,8 +61,8 @@ Partial Public Class ImageMeasure
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.ClipCopy = New System.Windows.Forms.ToolStripButton()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAs = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItemPrint = New System.Windows.Forms.ToolStripMenuItem()
@@ -73,11 +73,11 @@ Partial Public Class ImageMeasure
         Me.ExitXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.スケールToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.スケールの選択ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.マイクロスコープToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.マイクロスコープ1ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.マイクロスコープ2ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.スキャナーToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.写真ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.スケールの調整ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.表示VToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.画像の回転RToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.画像の右回転ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.画像の左回転ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.画像を水平に回転ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -213,23 +213,23 @@ Partial Public Class ImageMeasure
         '
         Me.ToolStrip1.BackColor = System.Drawing.SystemColors.MenuBar
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.SaveAsTool, Me.ToolStripSeparator1, Me.ToolStripPrintPreview, Me.ToolStripPrint, Me.ToolStripSeparator8, Me.ScaleSelect, Me.スケールの調整ToolStripButton, Me.ToolStripSeparator3, Me.TurnLeft, Me.TurnRight, Me.AngleAdust, Me.ToolStripSeparator2, Me.ZoomP, Me.ZoomN, Me.ToolStripSeparator4, Me.BackColorChange, Me.LineColorSet, Me.CharacterColorSet, Me.Unit, Me.Pen, Me.MeasureX, Me.MeasureY, Me.MeasureS, Me.MeasureA, Me.MeasureR, Me.ToolStripSeparator7, Me.UNDO, Me.MeasureClear, Me.ToolStripSeparator5, Me.ClipCopy})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenTool, Me.SaveAsTool, Me.ToolStripSeparator1, Me.ToolStripPrintPreview, Me.ToolStripPrint, Me.ToolStripSeparator8, Me.ScaleSelect, Me.スケールの調整ToolStripButton, Me.ToolStripSeparator3, Me.TurnLeft, Me.TurnRight, Me.AngleAdust, Me.ToolStripSeparator2, Me.ZoomP, Me.ZoomN, Me.ToolStripSeparator4, Me.BackColorChange, Me.LineColorSet, Me.CharacterColorSet, Me.Unit, Me.Pen, Me.MeasureX, Me.MeasureY, Me.MeasureS, Me.MeasureA, Me.MeasureR, Me.ToolStripSeparator7, Me.UNDO, Me.MeasureClear, Me.ToolStripSeparator5, Me.ClipCopy})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 26)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(873, 31)
         Me.ToolStrip1.TabIndex = 2
         Me.ToolStrip1.Text = "ToolStrip1"
         '
-        'ToolStripButton1
+        'OpenTool
         '
-        Me.ToolStripButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripButton1.Image = CType(resources.GetObject("ToolStripButton1.Image"), System.Drawing.Image)
-        Me.ToolStripButton1.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.ToolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButton1.Name = "ToolStripButton1"
-        Me.ToolStripButton1.Size = New System.Drawing.Size(28, 28)
-        Me.ToolStripButton1.Text = "画像ファイルを開く"
-        Me.ToolStripButton1.ToolTipText = "画像ファイルを開く"
+        Me.OpenTool.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.OpenTool.Image = CType(resources.GetObject("OpenTool.Image"), System.Drawing.Image)
+        Me.OpenTool.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.OpenTool.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.OpenTool.Name = "OpenTool"
+        Me.OpenTool.Size = New System.Drawing.Size(28, 28)
+        Me.OpenTool.Text = "画像ファイルを開く"
+        Me.OpenTool.ToolTipText = "画像ファイルを開く"
         '
         'SaveAsTool
         '
@@ -603,26 +603,26 @@ Partial Public Class ImageMeasure
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.スケールToolStripMenuItem, Me.表示VToolStripMenuItem, Me.mnuZoom, Me.Measure})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.スケールToolStripMenuItem, Me.画像の回転RToolStripMenuItem, Me.mnuZoom, Me.Measure})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(873, 26)
         Me.MenuStrip1.TabIndex = 1
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'ToolStripMenuItem1
-        '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.SaveAs, Me.ToolStripSeparator6, Me.ToolStripMenuItemPrint, Me.ToolStripMenuPrintPreview, Me.ToolStripMenuPrintSetup, Me.ToolStripSeparator9, Me.mnRecent, Me.ExitXToolStripMenuItem})
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(85, 22)
-        Me.ToolStripMenuItem1.Text = "ファイル(&F)"
-        '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.Image = CType(resources.GetObject("FileToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.SaveAs, Me.ToolStripSeparator6, Me.ToolStripMenuItemPrint, Me.ToolStripMenuPrintPreview, Me.ToolStripMenuPrintSetup, Me.ToolStripSeparator9, Me.mnRecent, Me.ExitXToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
-        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(190, 22)
-        Me.FileToolStripMenuItem.Text = "開く(&O)"
+        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(85, 22)
+        Me.FileToolStripMenuItem.Text = "ファイル(&F)"
+        '
+        'OpenToolStripMenuItem
+        '
+        Me.OpenToolStripMenuItem.Image = CType(resources.GetObject("OpenToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.OpenToolStripMenuItem.Name = "OpenToolStripMenuItem"
+        Me.OpenToolStripMenuItem.Size = New System.Drawing.Size(190, 22)
+        Me.OpenToolStripMenuItem.Text = "開く(&O)"
         '
         'SaveAs
         '
@@ -683,28 +683,28 @@ Partial Public Class ImageMeasure
         '
         'スケールの選択ToolStripMenuItem
         '
-        Me.スケールの選択ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.マイクロスコープToolStripMenuItem, Me.スキャナーToolStripMenuItem, Me.写真ToolStripMenuItem})
+        Me.スケールの選択ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.マイクロスコープ1ToolStripMenuItem, Me.マイクロスコープ2ToolStripMenuItem, Me.スキャナーToolStripMenuItem})
         Me.スケールの選択ToolStripMenuItem.Name = "スケールの選択ToolStripMenuItem"
         Me.スケールの選択ToolStripMenuItem.Size = New System.Drawing.Size(160, 22)
         Me.スケールの選択ToolStripMenuItem.Text = "スケールの選択"
         '
-        'マイクロスコープToolStripMenuItem
+        'マイクロスコープ1ToolStripMenuItem
         '
-        Me.マイクロスコープToolStripMenuItem.Name = "マイクロスコープToolStripMenuItem"
-        Me.マイクロスコープToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
-        Me.マイクロスコープToolStripMenuItem.Text = "マイクロスコープ 1"
+        Me.マイクロスコープ1ToolStripMenuItem.Name = "マイクロスコープ1ToolStripMenuItem"
+        Me.マイクロスコープ1ToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
+        Me.マイクロスコープ1ToolStripMenuItem.Text = "マイクロスコープ 1"
+        '
+        'マイクロスコープ2ToolStripMenuItem
+        '
+        Me.マイクロスコープ2ToolStripMenuItem.Name = "マイクロスコープ2ToolStripMenuItem"
+        Me.マイクロスコープ2ToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
+        Me.マイクロスコープ2ToolStripMenuItem.Text = "マイクロスコープ 2"
         '
         'スキャナーToolStripMenuItem
         '
         Me.スキャナーToolStripMenuItem.Name = "スキャナーToolStripMenuItem"
         Me.スキャナーToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
-        Me.スキャナーToolStripMenuItem.Text = "マイクロスコープ 2"
-        '
-        '写真ToolStripMenuItem
-        '
-        Me.写真ToolStripMenuItem.Name = "写真ToolStripMenuItem"
-        Me.写真ToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
-        Me.写真ToolStripMenuItem.Text = "スキャナー"
+        Me.スキャナーToolStripMenuItem.Text = "スキャナー"
         '
         'スケールの調整ToolStripMenuItem
         '
@@ -713,12 +713,12 @@ Partial Public Class ImageMeasure
         Me.スケールの調整ToolStripMenuItem.Size = New System.Drawing.Size(160, 22)
         Me.スケールの調整ToolStripMenuItem.Text = "スケールの調整"
         '
-        '表示VToolStripMenuItem
+        '画像の回転RToolStripMenuItem
         '
-        Me.表示VToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.画像の右回転ToolStripMenuItem, Me.画像の左回転ToolStripMenuItem, Me.画像を水平に回転ToolStripMenuItem})
-        Me.表示VToolStripMenuItem.Name = "表示VToolStripMenuItem"
-        Me.表示VToolStripMenuItem.Size = New System.Drawing.Size(105, 22)
-        Me.表示VToolStripMenuItem.Text = "画像の回転（&R)"
+        Me.画像の回転RToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.画像の右回転ToolStripMenuItem, Me.画像の左回転ToolStripMenuItem, Me.画像を水平に回転ToolStripMenuItem})
+        Me.画像の回転RToolStripMenuItem.Name = "画像の回転RToolStripMenuItem"
+        Me.画像の回転RToolStripMenuItem.Size = New System.Drawing.Size(105, 22)
+        Me.画像の回転RToolStripMenuItem.Text = "画像の回転（&R)"
         '
         '画像の右回転ToolStripMenuItem
         '

@@ -105,17 +105,17 @@ Public Class MeasureTests
     Public Sub ScaleModesSetTheScaleAndKeepMenuAndComboInStep()
         Using ui As Ui = Ui.WithPicture(Ui.UnitScale)
             With ui.Form
-                .スキャナーToolStripMenuItem.PerformClick()
-                Assert.Equal({False, True, False}, { .マイクロスコープToolStripMenuItem.Checked, .スキャナーToolStripMenuItem.Checked, .写真ToolStripMenuItem.Checked})
+                .マイクロスコープ2ToolStripMenuItem.PerformClick()
+                Assert.Equal({False, True, False}, { .マイクロスコープ1ToolStripMenuItem.Checked, .マイクロスコープ2ToolStripMenuItem.Checked, .スキャナーToolStripMenuItem.Checked})
                 Assert.Equal(1, .ScaleSelect.SelectedIndex)
                 Assert.Equal(0.01133F, .ScaleX)
 
                 .ScaleSelect.SelectedIndex = 2
-                Assert.Equal({False, False, True}, { .マイクロスコープToolStripMenuItem.Checked, .スキャナーToolStripMenuItem.Checked, .写真ToolStripMenuItem.Checked})
+                Assert.Equal({False, False, True}, { .マイクロスコープ1ToolStripMenuItem.Checked, .マイクロスコープ2ToolStripMenuItem.Checked, .スキャナーToolStripMenuItem.Checked})
                 Assert.Equal(0.05F, .ScaleY)
                 Assert.Equal(3, .ScaleN)
 
-                .マイクロスコープToolStripMenuItem.PerformClick()
+                .マイクロスコープ1ToolStripMenuItem.PerformClick()
                 Assert.Equal(0, .ScaleSelect.SelectedIndex)
                 Assert.Equal(1.0F, .ScaleX)
             End With

@@ -115,7 +115,7 @@ Friend Class Ui
     ''' <summary>Opens the file through ファイル > 開く and its dialog.</summary>
     Friend Sub Open(ByVal path As String)
         Expect(Choose(Form.OpenFileDialog1, path))
-        Form.FileToolStripMenuItem.PerformClick()
+        Form.OpenToolStripMenuItem.PerformClick()
     End Sub
 
     ''' <summary>Raises on PictureBox1 the event that a click of the user raises.</summary>

@@ -26,7 +26,7 @@ Public Class WindowTests
                 Assert.Equal(New Rectangle(120, 80, 700, 500), .Bounds)
                 Assert.Equal(0.25F, .ScaleX)
                 Assert.Equal(0.5F, .ScaleY)
-                Assert.True(.写真ToolStripMenuItem.Checked)
+                Assert.True(.スキャナーToolStripMenuItem.Checked)
                 Assert.Equal(2, .ScaleSelect.SelectedIndex)
                 Assert.Equal({"/pictures/new.bmp", "/pictures/old.jpg"}, .mnRecent.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
                 Assert.True(.Label1.Visible)
@@ -78,12 +78,12 @@ Public Class WindowTests
                 Assert.Equal(New Size(400, 300), .PictureBox1.Image.Size)
                 Assert.Equal(Color.Blue.ToArgb(), ui.Shown().GetPixel(100, 100).ToArgb())
                 Assert.True({ .ZoomN, .ZoomP, .TurnLeft, .TurnRight, .AngleAdust, .MeasureA, .MeasureR, .MeasureS, .MeasureX, .MeasureY, .MeasureClear, .LineColorSet, .CharacterColorSet, .BackColorChange, .ClipCopy}.All(Function(b) b.Enabled))
-                Assert.True({ .mnuZoom, .表示VToolStripMenuItem, .Measure}.All(Function(m) m.Enabled))
+                Assert.True({ .mnuZoom, .画像の回転RToolStripMenuItem, .Measure}.All(Function(m) m.Enabled))
                 ' The file is not kept open.
                 IO.File.Delete(bmp)
 
                 ui.Expect(Ui.Choose(.OpenFileDialog1, jpg))
-                .ToolStripButton1.PerformClick()
+                .OpenTool.PerformClick()
                 Assert.Equal("open.jpg", .LabelFileName.Text)
                 Assert.Equal(jpg, .mnRecent.DropDownItems(0).Text)
             End With
@@ -99,9 +99,9 @@ Public Class WindowTests
         Using ui As New Ui()
             ui.Start()
             ui.Expect(AddressOf Ui.Close)
-            ui.Form.FileToolStripMenuItem.PerformClick()
+            ui.Form.OpenToolStripMenuItem.PerformClick()
             ui.Expect(Ui.Choose(ui.Form.OpenFileDialog1, notImage), ui.Message())
-            ui.Form.FileToolStripMenuItem.PerformClick()
+            ui.Form.OpenToolStripMenuItem.PerformClick()
 
             Assert.Equal({"画像ファイルを開けません。" & vbCrLf & notImage}, ui.Seen)
             With ui.Form
@@ -137,7 +137,7 @@ Public Class WindowTests
     Public Sub CalibrationSetsTheScaleOfTheCurrentModeFromTheReferenceLine()
         Using ui As Ui = Ui.WithPicture()
             ui.Form.ZoomP.PerformClick()
-            ui.Form.スキャナーToolStripMenuItem.PerformClick()
+            ui.Form.マイクロスコープ2ToolStripMenuItem.PerformClick()
 
             ui.Form.スケールの調整ToolStripMenuItem.PerformClick()
             Assert.True(ui.Form.スケールの調整ToolStripButton.Checked)
