@@ -12,9 +12,9 @@ Partial Public Class ImageMeasure
       ' the Undo snapshot removes them. Graphics.FromImage needs a loaded image in a non-indexed
       ' pixel format.
       Dim g As Graphics = Graphics.FromImage(PictureBox1.Image)
-      Dim Brushes As SolidBrush
+      Dim brush As SolidBrush
       Dim f As New Font("MS UI Gothic", 14, FontStyle.Bold)
-      Brushes = New SolidBrush(CharacterColor)
+      brush = New SolidBrush(CharacterColor)
 
       '
       '   角度調整
@@ -190,14 +190,14 @@ Partial Public Class ImageMeasure
                   g.DrawLine(LinePen, X1, e.Y, X1 + K, e.Y - I)                       '   矢印2
                   g.DrawLine(LinePen, X2, e.Y, X2 - K, e.Y + I)                       '   矢印3
                   g.DrawLine(LinePen, X2, e.Y, X2 - K, e.Y - I)                       '   矢印4
-                  g.DrawString(W, f, Brushes, (X1 + X2) / 2 - 20, e.Y - 17)           '   文字
+                  g.DrawString(W, f, brush, (X1 + X2) / 2 - 20, e.Y - 17)             '   文字
                Else
                   g.DrawLine(LinePen, X2, e.Y, X2 + K, e.Y + I)                       '   矢印1
                   g.DrawLine(LinePen, X2, e.Y, X2 + K, e.Y - I)                       '   矢印2
                   g.DrawLine(LinePen, X1, e.Y, X1 - K, e.Y + I)                       '   矢印3
                   g.DrawLine(LinePen, X1, e.Y, X1 - K, e.Y - I)                       '   矢印4
                   g.DrawLine(LinePen, X1 - 12, e.Y, X2 + 60, e.Y)                     '   基線
-                  g.DrawString(W, f, Brushes, X2 + 15, e.Y - 17)                      '   文字
+                  g.DrawString(W, f, brush, X2 + 15, e.Y - 17)                        '   文字
                End If
 
                MsgText.Text = ""
@@ -296,7 +296,7 @@ Partial Public Class ImageMeasure
                   ' Rotating 270 degrees makes the value read bottom to top along the vertical
                   ' line, anchored at its midpoint.
                   g.RotateTransform(270)
-                  g.DrawString(W, f, Brushes, -25, -17)                               '   文字
+                  g.DrawString(W, f, brush, -25, -17)                                 '   文字
                Else
                   g.DrawLine(LinePen, e.X, Y1 - 60, e.X, Y2 + 12)                     '   基線
                   g.DrawLine(LinePen, e.X, Y1, e.X + K, Y1 - I)                       '   矢印1
@@ -307,7 +307,7 @@ Partial Public Class ImageMeasure
                   g.ResetTransform()
                   g.TranslateTransform(e.X, (Y1 + Y2) / 2)
                   g.RotateTransform(270)
-                  g.DrawString(W, f, Brushes, 30, -17)                                '   文字
+                  g.DrawString(W, f, brush, 30, -17)                                  '   文字
                End If
 
                MsgText.Text = ""
@@ -467,7 +467,7 @@ Partial Public Class ImageMeasure
                   ' RotateTransform turns clockwise on screen, so -A degrees lays the text along a
                   ' line whose A was taken with Y upward.
                   g.RotateTransform(-A * 180 / PI)
-                  g.DrawString(W, f, Brushes, -25, -17)                               '   文字
+                  g.DrawString(W, f, brush, -25, -17)                                 '   文字
                Else
                   g.DrawLine(LinePen, X4, Y4, X4 - I, Y4 + K)                         '   矢印3
                   g.DrawLine(LinePen, X4, Y4, X4 - I2, Y4 + K2)                       '   矢印4
@@ -485,7 +485,7 @@ Partial Public Class ImageMeasure
                   g.ResetTransform()
                   g.TranslateTransform((X3 + X4) / 2, (Y3 + Y4) / 2)
                   g.RotateTransform(-A * 180 / PI)
-                  g.DrawString(W, f, Brushes, 5, -17)                               '   文字
+                  g.DrawString(W, f, brush, 5, -17)                                 '   文字
                End If
 
                MsgText.Text = ""
@@ -621,10 +621,10 @@ Partial Public Class ImageMeasure
                C = (A + B) / 2
                If (A + B) / 2 > 180 Then
                   g.RotateTransform((A + B) / 2 + 90)
-                  g.DrawString(W, f, Brushes, -20, -17)
+                  g.DrawString(W, f, brush, -20, -17)
                Else
                   g.RotateTransform((A + B) / 2 - 90)
-                  g.DrawString(W, f, Brushes, -20, -17)
+                  g.DrawString(W, f, brush, -20, -17)
                End If
                MsgText.Text = ""
 
@@ -733,7 +733,7 @@ Partial Public Class ImageMeasure
                ' Text runs along the radius from P2 to the centre, placed at its midpoint.
                C = Math.Atan((Y2 - YB) / (X2 - XB)) * 180 / PI
                g.RotateTransform(C)
-               g.DrawString("R" & W, f, Brushes, -20, -17)
+               g.DrawString("R" & W, f, brush, -20, -17)
                MsgText.Text = ""
 
                MeasureRFlag = False
@@ -768,7 +768,7 @@ Partial Public Class ImageMeasure
       End If
 
       f.Dispose()
-      Brushes.Dispose()
+      brush.Dispose()
       g.Dispose()
    End Sub
 End Class

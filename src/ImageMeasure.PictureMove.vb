@@ -25,10 +25,10 @@ Partial Public Class ImageMeasure
         ' pointer from point 1.
         If AngleAdustFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, YB)
+            Dim PDownB As New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             'draw new line
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
@@ -42,10 +42,10 @@ Partial Public Class ImageMeasure
 
         If ScaleAdustFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, YB)
+            Dim PDownB As New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             'draw new line
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
@@ -57,10 +57,10 @@ Partial Public Class ImageMeasure
 
         If PenFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, YB)
+            Dim PDownB As New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             'draw new line
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
@@ -74,16 +74,16 @@ Partial Public Class ImageMeasure
         ' line to the pointer.
         If MeasureXFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(X1, YB)
+            Dim PDownB As New Point(X1, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(X1, YB)
-            PDOwnB = New Point(XB, YB)
+            PDownB = New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
                             PictureBox1.PointToScreen(New Point(X1, e.Y)), LineColor2)
@@ -98,22 +98,22 @@ Partial Public Class ImageMeasure
             ' With two points, the preview is two vertical lines from points 1 and 2 down to the
             ' pointer's Y, joined by a horizontal line at that Y. Only the pointer's Y matters.
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(X1, YB)
+            Dim PDownB As New Point(X1, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(X2, Y2)
-            PDOwnB = New Point(X2, YB)
+            PDownB = New Point(X2, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(X1, YB)
-            PDOwnB = New Point(X2, YB)
+            PDownB = New Point(X2, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
                             PictureBox1.PointToScreen(New Point(X1, e.Y)), LineColor2)
@@ -132,16 +132,16 @@ Partial Public Class ImageMeasure
         ' pointer's X, then a vertical line.
         If MeasureYFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, Y1)
+            Dim PDownB As New Point(XB, Y1)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(XB, Y1)
-            PDOwnB = New Point(XB, YB)
+            PDownB = New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
                             PictureBox1.PointToScreen(New Point(e.X, Y1)), LineColor2)
@@ -153,22 +153,22 @@ Partial Public Class ImageMeasure
             YB = e.Y
         ElseIf MeasureYFlag = True And PointSet = 2 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, Y1)
+            Dim PDownB As New Point(XB, Y1)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(X2, Y2)
-            PDOwnB = New Point(XB, Y2)
+            PDownB = New Point(XB, Y2)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             PTopB = New Point(XB, Y1)
-            PDOwnB = New Point(XB, Y2)
+            PDownB = New Point(XB, Y2)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
                             PictureBox1.PointToScreen(New Point(e.X, Y1)), LineColor2)
@@ -185,10 +185,10 @@ Partial Public Class ImageMeasure
 
         If MeasureSFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, YB)
+            Dim PDownB As New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             'draw new line
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
@@ -281,10 +281,10 @@ Partial Public Class ImageMeasure
         ' follows the pointer from point 3.
         If MeasureAFlag = True And PointSet = 1 Then
             Dim PTopB As New Point(X1, Y1)
-            Dim PDOwnB As New Point(XB, YB)
+            Dim PDownB As New Point(XB, YB)
 
             'erase last line
-            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDOwnB), LineColor2)
+            ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(PTopB), PictureBox1.PointToScreen(PDownB), LineColor2)
 
             'draw new line
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), _
