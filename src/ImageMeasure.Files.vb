@@ -40,27 +40,25 @@ Partial Public Class ImageMeasure
 
     Private Sub ExitXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitXToolStripMenuItem.Click
         Dim num As Integer
-        ' Registry.SetValue creates this key under the current user if it does not exist yet.
-        Dim reg As String = "HKEY_CURRENT_USER\Software\Drabetia\ImgMeasure"
-
+        ' Registry.SetValue creates KeyName under the current user if it does not exist yet.
 
         ' While minimized, Windows reports off-screen coordinates, so the last restored or
         ' maximized bounds are kept instead.
         If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
-            My.Computer.Registry.SetValue(reg, "Left", Me.Left)
-            My.Computer.Registry.SetValue(reg, "Top", Me.Top)
-            My.Computer.Registry.SetValue(reg, "Width", Me.Width)
-            My.Computer.Registry.SetValue(reg, "Height", Me.Height)
+            My.Computer.Registry.SetValue(KeyName, "Left", Me.Left)
+            My.Computer.Registry.SetValue(KeyName, "Top", Me.Top)
+            My.Computer.Registry.SetValue(KeyName, "Width", Me.Width)
+            My.Computer.Registry.SetValue(KeyName, "Height", Me.Height)
         End If
 
         ' Scale settings are saved whatever the window state is.
-        My.Computer.Registry.SetValue(reg, "Scale1", Scale1)
-        My.Computer.Registry.SetValue(reg, "Scale2", Scale2)
-        My.Computer.Registry.SetValue(reg, "Scale3", Scale3)
-        My.Computer.Registry.SetValue(reg, "ScaleN", ScaleN)
-        My.Computer.Registry.SetValue(reg, "ScaleY1", ScaleY1)
-        My.Computer.Registry.SetValue(reg, "ScaleY2", ScaleY2)
-        My.Computer.Registry.SetValue(reg, "ScaleY3", ScaleY3)
+        My.Computer.Registry.SetValue(KeyName, "Scale1", Scale1)
+        My.Computer.Registry.SetValue(KeyName, "Scale2", Scale2)
+        My.Computer.Registry.SetValue(KeyName, "Scale3", Scale3)
+        My.Computer.Registry.SetValue(KeyName, "ScaleN", ScaleN)
+        My.Computer.Registry.SetValue(KeyName, "ScaleY1", ScaleY1)
+        My.Computer.Registry.SetValue(KeyName, "ScaleY2", ScaleY2)
+        My.Computer.Registry.SetValue(KeyName, "ScaleY3", ScaleY3)
 
         '最近使用したファイル
         num = m_recent.Count

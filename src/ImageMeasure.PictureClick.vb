@@ -45,7 +45,6 @@ Partial Public Class ImageMeasure
             End If
          End If
          If e.Button = Windows.Forms.MouseButtons.Right Then
-            PictureBox1.PointToScreen(New Point(X1, Y1))
             ' DrawReversibleLine inverts screen pixels, so drawing the segment from X1,Y1 to XB,YB
             ' again removes it.
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
@@ -83,7 +82,6 @@ Partial Public Class ImageMeasure
             End If
          End If
          If e.Button = Windows.Forms.MouseButtons.Right Then
-            PictureBox1.PointToScreen(New Point(X1, Y1))
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
             MsgText.Text = ""
 
@@ -119,7 +117,6 @@ Partial Public Class ImageMeasure
             End If
          End If
          If e.Button = Windows.Forms.MouseButtons.Right Then
-            PictureBox1.PointToScreen(New Point(X1, Y1))
             ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
             MsgText.Text = ""
 
@@ -215,20 +212,15 @@ Partial Public Class ImageMeasure
             ' are the L from X1,Y1 through X1,YB to XB,YB; after two, both extension lines and the
             ' line joining them.
             If MeasureXFlag = True And PointSet = 1 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X1, YB)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X1, YB))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, YB)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
 
             ElseIf MeasureXFlag = True And PointSet = 2 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X1, YB)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X2, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2)), PictureBox1.PointToScreen(New Point(X2, YB)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X1, YB))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, YB)), PictureBox1.PointToScreen(New Point(X2, YB)), LineColor2)
             End If
 
@@ -321,20 +313,15 @@ Partial Public Class ImageMeasure
 
          If e.Button = Windows.Forms.MouseButtons.Right Then
             If MeasureYFlag = True And PointSet = 1 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, Y1)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(XB, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(XB, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
 
             ElseIf MeasureYFlag = True And PointSet = 2 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, Y1)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X2, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2)), PictureBox1.PointToScreen(New Point(XB, Y2)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(XB, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(XB, Y1)), PictureBox1.PointToScreen(New Point(XB, Y2)), LineColor2)
             End If
 
@@ -499,17 +486,13 @@ Partial Public Class ImageMeasure
 
          If e.Button = Windows.Forms.MouseButtons.Right Then
             If MeasureSFlag = True And PointSet = 1 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
 
             ElseIf MeasureSFlag = True And PointSet = 2 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB2, YB2)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X2, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(XB, YB))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(XB, YB)), PictureBox1.PointToScreen(New Point(XB2, YB2)), LineColor2)
             End If
 
@@ -561,19 +544,15 @@ Partial Public Class ImageMeasure
                End If
 
                If Y1 < Y2 And Y2 < Y5 Or Y1 > Y2 And Y2 > Y5 Then
-                  PictureBox1.PointToScreen(New Point(X1, Y1))
                   ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X2, Y2)), LineColor2)
                End If
                If Y1 < Y5 And Y2 < Y5 Or Y1 > Y5 And Y2 > Y5 Then
-                  PictureBox1.PointToScreen(New Point(X1, Y1))
                   ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X5, Y5)), LineColor2)
                End If
                If Y3 < Y4 And Y4 < Y5 Or Y3 > Y4 And Y4 > Y5 Then
-                  PictureBox1.PointToScreen(New Point(X3, Y3))
                   ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X3, Y3)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
                End If
                If Y3 < Y5 And Y4 < Y5 Or Y3 > Y5 And Y4 > Y5 Then
-                  PictureBox1.PointToScreen(New Point(X3, Y3))
                   ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X3, Y3)), PictureBox1.PointToScreen(New Point(X5, Y5)), LineColor2)
                End If
                MsgText.Text = "角度測定:  記入位置を指定してください。"
@@ -637,16 +616,12 @@ Partial Public Class ImageMeasure
 
          If e.Button = Windows.Forms.MouseButtons.Right Then
             If MeasureAFlag = True And PointSet = 1 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
             ElseIf MeasureAFlag = True And PointSet = 2 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X2, Y2)), LineColor2)
             ElseIf MeasureAFlag = True And PointSet = 3 Then
-               PictureBox1.PointToScreen(New Point(X1, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1)), PictureBox1.PointToScreen(New Point(X2, Y2)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X3, Y3))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X3, Y3)), PictureBox1.PointToScreen(New Point(XB, YB)), LineColor2)
             End If
 
@@ -668,18 +643,14 @@ Partial Public Class ImageMeasure
                Y1 = e.Y
                ' Marks the clicked point with a 10 px reversible cross. The same cross is drawn
                ' again after the third point or on cancel, which removes it.
-               PictureBox1.PointToScreen(New Point(X1 - 5, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1 - 5, Y1)), PictureBox1.PointToScreen(New Point(X1 + 5, Y1)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X1, Y1 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1 - 5)), PictureBox1.PointToScreen(New Point(X1, Y1 + 5)), LineColor2)
                MsgText.Text = "円弧測定:  円弧上の2点目を指定してください。"
                PointSet = 1
             ElseIf PointSet = 1 Then
                X2 = e.X
                Y2 = e.Y
-               PictureBox1.PointToScreen(New Point(X2 - 5, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2 - 5, Y2)), PictureBox1.PointToScreen(New Point(X2 + 5, Y2)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X2, Y2 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2 - 5)), PictureBox1.PointToScreen(New Point(X2, Y2 + 5)), LineColor2)
 
                MsgText.Text = "円弧測定:  円弧上の3点目を指定してください。"
@@ -711,13 +682,9 @@ Partial Public Class ImageMeasure
 
                R = Math.Sqrt((X1 - XB) ^ 2 + (Y1 - YB) ^ 2)
 
-               PictureBox1.PointToScreen(New Point(X1 - 5, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1 - 5, Y1)), PictureBox1.PointToScreen(New Point(X1 + 5, Y1)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X1, Y1 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1 - 5)), PictureBox1.PointToScreen(New Point(X1, Y1 + 5)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X2 - 5, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2 - 5, Y2)), PictureBox1.PointToScreen(New Point(X2 + 5, Y2)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X2, Y2 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2 - 5)), PictureBox1.PointToScreen(New Point(X2, Y2 + 5)), LineColor2)
 
                g.DrawLine(LinePen, XB - 5, YB, XB + 5, YB)
@@ -745,19 +712,13 @@ Partial Public Class ImageMeasure
 
          If e.Button = Windows.Forms.MouseButtons.Right Then
             If MeasureRFlag = True And PointSet = 1 Then
-               PictureBox1.PointToScreen(New Point(X1 - 5, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1 - 5, Y1)), PictureBox1.PointToScreen(New Point(X1 + 5, Y1)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X1, Y1 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1 - 5)), PictureBox1.PointToScreen(New Point(X1, Y1 + 5)), LineColor2)
             ElseIf MeasureRFlag = True And PointSet = 2 Then
-               PictureBox1.PointToScreen(New Point(X1 - 5, Y1))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1 - 5, Y1)), PictureBox1.PointToScreen(New Point(X1 + 5, Y1)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X1, Y1 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X1, Y1 - 5)), PictureBox1.PointToScreen(New Point(X1, Y1 + 5)), LineColor2)
 
-               PictureBox1.PointToScreen(New Point(X2 - 5, Y2))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2 - 5, Y2)), PictureBox1.PointToScreen(New Point(X2 + 5, Y2)), LineColor2)
-               PictureBox1.PointToScreen(New Point(X2, Y2 - 5))
                ControlPaint.DrawReversibleLine(PictureBox1.PointToScreen(New Point(X2, Y2 - 5)), PictureBox1.PointToScreen(New Point(X2, Y2 + 5)), LineColor2)
             End If
             MsgText.Text = ""

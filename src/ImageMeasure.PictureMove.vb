@@ -12,9 +12,6 @@ Partial Public Class ImageMeasure
     ''' held in XB/YB (and XB2/YB2), then draws them at the new position.
     ''' </summary>
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-
-        Dim myGraph As Graphics = PictureBox1.CreateGraphics
-
         ' The shown value is the pixel position times ScaleX divided by m_scale, rounded to 3
         ' decimals. For example, e.X = 200, ScaleX = 0.5 and m_scale = 2 give "X50". Both labels
         ' use ScaleX.
@@ -306,8 +303,6 @@ Partial Public Class ImageMeasure
             XB = e.X
             YB = e.Y
         End If
-
-        myGraph.Dispose()
     End Sub
 #End Region
 
